@@ -23,6 +23,32 @@ Partial Public Class KaraokeForm
     Public Shared Sub Main()
         Application.Run(New KaraokeForm)
     End Sub
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        StatusLabel.Text = "Recording. Pressing the stop button will end it."
+        StatusLabel.Refresh()
+        Button1.Enabled = False ' button record off
+        Button2.Enabled = False ' playback off
+        Button3.Enabled = True ' stop on
+        Button5.Enabled = False ' submit work off
+        ' Starts the backing track, then records from the default audio device into the file
+        ' that playback plays.
+        Player.URL = TextBox1.Text
+        Player.controls.play()
+        Encoder = New WMEncoder
+        Dim SrcGrp As IWMEncSourceGroup = Encoder.SourceGroupCollection.Add("SG_1")
+        Dim SrcAud As IWMEncSource = SrcGrp.AddSource(WMENC_SOURCE_TYPE.WMENC_AUDIO)
+        SrcAud.SetInput("Default_Audio_Device", "Device", "")
+        Dim i As Integer
+        For i = 0 To Encoder.ProfileCollection.Count - 1
+            If Encoder.ProfileCollection.Item(i).Name = "Windows Media Audio 8 for Dial-up Modem (CD quality, 64 Kbps)" Then
+                SrcGrp.Profile = Encoder.ProfileCollection.Item(i)
+            End If
+        Next
+        Encoder.File.LocalFileName = "c:\temp\OutputFile.wma"
+        Encoder.Start()
+        blnPlaying = True
+        Timer1.Enabled = True
+    End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         StatusLabel.Text = "Pressing the record button will start the backing track."
         StatusLabel.Refresh()
@@ -170,8 +196,12 @@ Partial Public Class KaraokeForm
         ExpectedSampleRate = OutStats.ExpectedSampleRate
         SampleCount = OutStats.SampleCount
         ' Progress1.Value must stay within 0 to 5000, because a ProgressBar throws
-        ' ArgumentOutOfRangeException for a value outside Minimum to Maximum. CInt rounds half
-        ' to even.
+        ' ArgumentOutOfRangeException for a value outside Minimum to Maximum, so a take that
+        ' would pass the demo's 5MB stops as Stop stops it. CInt rounds half to even.
+        If intStored + CInt(ByteCount) > Progress1.Maximum Then
+            Button3_Click(sender, e)
+            Exit Sub
+        End If
         Progress1.Value = intStored + CInt(ByteCount)
         Progress1.Refresh()
 
