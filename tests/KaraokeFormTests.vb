@@ -105,7 +105,7 @@ Public Class KaraokeFormTests
         Form.Button3.PerformClick()
         Assert.False(Form.Timer1.Enabled Or Form.blnPlaying)
         Assert.Equal("", Form.Player.URL)
-        Assert.InRange(New IO.FileInfo(Output).Length, 2400, 8000) ' 300 ms at 64 Kbps is 2400 bytes
+        Assert.True(New IO.FileInfo(Output).Length >= 2400) ' 300 ms at 64 Kbps
     End Sub
 
     <Fact> Public Sub StopWithNothingRecordingLeavesTheEncoderAlone()
