@@ -163,41 +163,24 @@ Partial Public Class KaraokeForm
 
     ''' <summary>
     ''' Each tick reads only the audio output statistics of the running encoder and moves the
-    ''' bar. The other fields it reads are not used.
+    ''' bar.
     ''' </summary>
     Private Sub Timer1_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         Dim STS As IWMEncStatistics
         Dim OutStats As IWMEncOutputStats
-        Dim AverageBitrate As Long
-        Dim AverageSampleRate As Long
         Dim ByteCount As Decimal
-        Dim CurrentBitrate As Long
-        Dim CurrentSampleRate As Long
-        Dim DroppedByteCount As Long
-        Dim DroppedSampleCount As Long
-        Dim ExpectedBitrate As Long
-        Dim ExpectedSampleRate As Long
-        Dim SampleCount As Long
 
         STS = Encoder.Statistics
         OutStats = STS.StreamOutputStats(WMENC_SOURCE_TYPE.WMENC_AUDIO, 0, 0)
 
-        AverageBitrate = OutStats.AverageBitrate
-        AverageSampleRate = OutStats.AverageSampleRate
         ' The reported byte count is scaled by 10.24 before it is compared with the bar
         ' maximum of 5000. For example, 100 reported bytes add 1024, so the bar fills at about
         ' 489 reported bytes.
         ByteCount = OutStats.ByteCount * 10.24
-        CurrentBitrate = OutStats.CurrentBitrate
-        CurrentSampleRate = OutStats.CurrentSampleRate
-        DroppedByteCount = OutStats.DroppedByteCount
-        DroppedSampleCount = OutStats.DroppedSampleCount
-        ExpectedBitrate = OutStats.ExpectedBitrate
-        ExpectedSampleRate = OutStats.ExpectedSampleRate
-        SampleCount = OutStats.SampleCount
         ' Progress1.Value must stay within 0 to 5000, because a ProgressBar throws
-        ' ArgumentOutOfRangeException for a value outside Minimum to Maximum, so a take that
-        ' would pass the demo's 5MB stops as Stop stops it. CInt rounds half to even.
+        ' ArgumentOutOfRangeException for a value outside Minimum to Maximum. CInt rounds half
+        ' to even.
+        ' A take that would pass the demo's 5MB stops as Stop stops it.
         If intStored + CInt(ByteCount) > Progress1.Maximum Then
             Button3_Click(sender, e)
             Exit Sub

@@ -9,7 +9,7 @@ Namespace WMEncoderLib
     Public Class WMEncoder
         Public ReadOnly SourceGroupCollection As New IWMEncSourceGroupCollection
         Public ReadOnly ProfileCollection As New List(Of IWMEncProfile) From {
-            New IWMEncProfile With {.Name = "Windows Media Audio 8 for Dial-up Modem (CD quality, 64 Kbps)", .Bitrate = 64000, .SampleRate = 44100}}
+            New IWMEncProfile With {.Name = "Windows Media Audio 8 for Dial-up Modem (CD quality, 64 Kbps)", .Bitrate = 64000}}
         Public ReadOnly File As New IWMEncFile
         Public ReadOnly Statistics As New IWMEncStatistics With {.Take = Me}
         Friend Profile As IWMEncProfile
@@ -47,7 +47,7 @@ Namespace WMEncoderLib
 
     Public Class IWMEncProfile
         Public Name As String
-        Friend Bitrate, SampleRate As Integer
+        Friend Bitrate As Integer
     End Class
 
     Public Class IWMEncSourceGroupCollection
@@ -86,21 +86,12 @@ Namespace WMEncoderLib
     End Class
 
     ' The take as it stands. ByteCount is a CURRENCY value, the count divided by 10,000.
-    ' Silence is never dropped, so the dropped counts stay 0.
     Public Class IWMEncOutputStats
         Public ByteCount As Decimal
-        Public AverageBitrate, AverageSampleRate, CurrentBitrate, CurrentSampleRate, ExpectedBitrate, ExpectedSampleRate As Integer
-        Public DroppedByteCount, DroppedSampleCount, SampleCount As Long
 
         Friend Sub New(Take As WMEncoder)
             SyncLock Take
-                Dim Seconds As Double = Take.Clock.Elapsed.TotalSeconds
                 ByteCount = Take.Written / 10000D
-                ExpectedBitrate = Take.Profile.Bitrate
-                ExpectedSampleRate = Take.Profile.SampleRate
-                SampleCount = CLng(Seconds * ExpectedSampleRate)
-                If Take.Clock.IsRunning Then CurrentBitrate = ExpectedBitrate : CurrentSampleRate = ExpectedSampleRate
-                If Seconds > 0 Then AverageBitrate = CInt(Take.Written * 8 / Seconds) : AverageSampleRate = CInt(SampleCount / Seconds)
             End SyncLock
         End Sub
     End Class
