@@ -80,7 +80,7 @@ Partial Public Class KaraokeForm
 
     End Sub
 
-    Private Sub frm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub KaraokeForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         blnFirsttime = True
         ProgressLabel.Visible = False
         DemoNoticeLabel.Visible = False
