@@ -81,18 +81,14 @@ Namespace WMEncoderLib
         Friend Take As WMEncoder
 
         Public Function StreamOutputStats(SourceType As WMENC_SOURCE_TYPE, MediaIndex As Short, BitrateIndex As Short) As IWMEncOutputStats
-            Return New IWMEncOutputStats(Take)
+            SyncLock Take
+                Return New IWMEncOutputStats With {.ByteCount = Take.Written / 10000D}
+            End SyncLock
         End Function
     End Class
 
     ' The take as it stands. ByteCount is a CURRENCY value, the count divided by 10,000.
     Public Class IWMEncOutputStats
         Public ByteCount As Decimal
-
-        Friend Sub New(Take As WMEncoder)
-            SyncLock Take
-                ByteCount = Take.Written / 10000D
-            End SyncLock
-        End Sub
     End Class
 End Namespace
